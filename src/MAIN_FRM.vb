@@ -1,0 +1,434 @@
+Option Compare Text
+
+Imports System.IO
+Imports System.Runtime.InteropServices
+Imports Microsoft.VisualBasic
+Imports System.ComponentModel
+Imports System.Windows.Forms
+Imports System.Drawing.SystemIcons
+Imports System.IO.Path
+Imports System.Collections.ObjectModel
+
+Public Class MAIN_FRM
+
+    'Variables
+    Dim PANGFX As Drawing.Graphics
+    Dim IsVistaSystem As Boolean
+    Dim PointOfBeginDrag As Point
+    Dim DWMFrame As SolidBrush
+    Dim inset As Margins
+    Dim TotalFileSizesInBytes As Long
+    Dim SizeUpdateTicker As Long
+    Dim Sizess() As String
+    Private CLXN_FILE_SIZES As Collection(Of Long)
+    Dim TTLFLEVENTS As Long
+
+    <System.Runtime.InteropServices.DllImport("dwmapi.dll", CharSet:=CharSet.Auto)> _
+    Public Shared Sub DwmExtendFrameIntoClientArea(ByVal hWnd As IntPtr, ByRef pMargins As Margins)
+    End Sub
+
+    <System.Runtime.InteropServices.DllImport("dwmapi.dll", CharSet:=CharSet.Auto)> _
+    Public Shared Sub DwmIsCompositionEnabled(ByRef IsIt As Boolean)
+    End Sub
+
+    Function IsVistaSys() As Boolean
+
+        'Fuzzy logic to determine whether or not we're on Vista
+        Dim ItIs As System.Windows.Forms.DialogResult
+        Dim VisualStr As String
+
+
+        ' Only the first character is read, so the test uses the leading digit of the version
+        ' string. CInt throws if that character is not a digit.
+        VisualStr = Strings.Left(My.Computer.Info.OSVersion, 1)
+        Dim i As Integer
+        i = CInt(VisualStr)
+
+        If i >= 6 Then
+            'Is Vista
+            Return True
+        Else
+            'Is XP
+            Return False
+        End If
+
+    End Function
+
+
+    Private Sub MAIN_FRM_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+
+        'Used for moving the window around
+        If e.Button = Windows.Forms.MouseButtons.Left Then Me.Left += (e.X - PointOfBeginDrag.X) : Me.Top += (e.Y - PointOfBeginDrag.Y)
+
+    End Sub
+
+    Private Sub AeroPanel_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AeroPanel.MouseDown
+
+        ' The grab point is stored in panel coordinates. The move handler shifts the form by the
+        ' mouse's offset from it.
+        PointOfBeginDrag.X = e.X
+        PointOfBeginDrag.Y = e.Y
+
+    End Sub
+
+    Private Sub AeroPanel_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AeroPanel.MouseMove
+        'Used for moving the window around
+        If e.Button = Windows.Forms.MouseButtons.Left Then Me.Left += (e.X - PointOfBeginDrag.X) : Me.Top += (e.Y - PointOfBeginDrag.Y)
+
+    End Sub
+
+    Private Sub MAIN_FRM_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Me.ListView1.AutoResizeColumns(System.Windows.Forms.ColumnHeaderAutoResizeStyle.HeaderSize)
+
+        PANGFX = Me.AeroPanel.CreateGraphics
+
+
+        Dim womp As String
+
+        womp = FormatNumber(1000.34, 0, TriState.True, TriState.UseDefault, TriState.UseDefault)
+
+    End Sub
+
+    Private Sub MAIN_FRM_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+
+        'Used for dragging and moving the window
+        PointOfBeginDrag.X = e.X
+        PointOfBeginDrag.Y = e.Y
+
+    End Sub
+
+    Private Sub AeroPanel_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles AeroPanel.Paint
+
+        ' The glass frame extends down by the height of the panel only.
+        inset.Top = Me.AeroPanel.Height
+        inset.Left = 0
+        inset.Right = 0
+        inset.Bottom = 0
+
+        Dim IsIt As Boolean = False
+
+        ' dwmapi.dll is only called on version 6 and later. Otherwise IsIt stays False and the
+        ' panel falls back to the system control colour.
+        If IsVistaSystem = True Then DwmIsCompositionEnabled(IsIt)
+
+        If IsIt = True Then
+
+            If IsVistaSystem = True Then DwmExtendFrameIntoClientArea(Me.Handle, inset)
+
+        Else
+
+            Me.AeroPanel.BackColor = System.Drawing.SystemColors.Control
+
+        End If
+
+        ' The previous Graphics is disposed before a new one is created on each paint.
+        PANGFX.Dispose()
+        PANGFX = Me.AeroPanel.CreateGraphics
+        PANGFX.FillRectangle(DWMFrame, New Rectangle(0, 0, Me.Width, Me.Height))
+
+
+    End Sub
+
+    ''' <summary>
+    ''' Rounds up by converting the number to text and cutting it at the ".", so 2.5 becomes "2."
+    ''' and then 3. A whole number has no "." and is returned unchanged. If an error occurs, a
+    ''' message is shown and 0 is returned.
+    ''' </summary>
+    Public Function RoundUp(ByVal InputVal As Double) As Double
+
+        Try
+            Dim DecPos As Long = InStr(1, InputVal, ".", vbTextCompare)
+            If DecPos > 0 Then
+                RoundUp = CDbl(Mid(InputVal, 1, DecPos)) + 1 'Value before dec + 1
+            Else
+                RoundUp = InputVal 'No Dec, safe to round
+            End If
+        Catch ex As Exception
+            MsgBox(Err.Description, vbOKOnly, "RoundUp Error")
+        End Try
+    End Function
+
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+
+        ListView1.Items.Clear()
+        ' Old sizes are cleared so this scan does not add to the previous one.
+        Me.CLXN_FILE_SIZES.Clear()
+        Me.TTLFLEVENTS = 0
+        My.Application.DoEvents()
+
+
+        Me.ToolStripStatusLabel1.Text = "Scanning!"
+        ' Links are disabled because DoEvents in the loop lets the user click again and start a
+        ' second scan inside this one.
+        Me.LinkLabel1.Enabled = False
+        Me.LinkLabel2.Enabled = False
+        My.Application.DoEvents()
+        My.Application.DoEvents()
+
+        Dim TTLFLES As Long
+        Dim fileinfor As IO.FileInfo
+        Dim ex As Exception
+        Dim FileNames As New Collection(Of String)
+
+
+        For Each foundFile As String In recursivesearch.GetFiles(Me.TextBox1.Text)
+
+            ' A file whose size cannot be read is skipped. It is neither stored nor counted.
+            Try
+                'Read the file to get the file size
+                fileinfor = New IO.FileInfo(foundFile)
+                Me.CLXN_FILE_SIZES.Add(fileinfor.Length)
+            Catch ex
+                Continue For
+            End Try
+
+            Me.TTLFLEVENTS = Me.TTLFLEVENTS + 1
+
+            ' Status and DoEvents run at most every 200 ms, so the UI stays responsive without
+            ' slowing the scan.
+            If SizeUpdateTicker < My.Computer.Clock.TickCount Then
+                'Only update the sizing every 200ms
+                SizeUpdateTicker = My.Computer.Clock.TickCount + 200
+                ToolStripStatusLabel1.Text = Me.TTLFLEVENTS & " files processed..."
+                My.Application.DoEvents()
+            End If
+
+        Next
+
+        My.Application.DoEvents()
+
+        CalcCLS()
+
+        My.Application.DoEvents()
+
+        ' Export stays disabled until at least one scan has filled the list.
+        Me.LinkLabel6.Enabled = True
+
+    End Sub
+
+    Public Function CalcCLS() As Boolean
+
+        Dim TotalBytesWasted As Int32
+        Dim TotalSize As Int32
+        Dim Ten, NineK, VMultiplier, NineK8, FIF, Answer As Int64
+        Dim VarBytes, NeedSpace, wastedspace, InLoop, VivaNum, Z, FinalSpace As Int64
+        Dim NeedS, FinalSpaceBytes As Int32
+        Dim FullSpaces, NetSpace, Remaining, xBytes, BigSpace, NeedSS As Double
+        Dim thelist As String()
+
+        ToolStripStatusLabel1.Text = "Calculating..."
+        My.Application.DoEvents()
+
+        ' Each entry is "clusterSize|label". The first field must parse as a Long and must not be
+        ' zero, because it is the divisor below. The second field becomes the row text.
+        For Each VData As String In Sizess
+
+            Dim VarClustSize As Long
+
+            thelist = Split(VData, "|")
+
+            VarClustSize = CLng(thelist(0))
+
+            Dim TotalSize1 As Long
+            Dim TotalFStoredBBytes, WastedHdSpceBbytes, TotalFStoredKBytes, TotalFStoredMBytes, FileCount1, TOtalFileCounta As Long
+            Dim WastedHdSpceKbytes, WastedHdSpceMbytes As Int32
+            Dim FileCount As Int32
+            Dim AveSize As Int32
+            Dim AveSizeMB As Int32
+            Dim PrefBytes As String
+
+            PrefBytes = thelist(1)
+
+            Dim VClusteSiz As Long
+            VClusteSiz = VarClustSize
+
+            TotalSize1 = 0
+            TotalFStoredBBytes = 0
+            WastedHdSpceBbytes = 0
+            TotalFStoredKBytes = 0
+            WastedHdSpceKbytes = 0
+            WastedHdSpceMbytes = 0
+
+            AveSize = 0
+            AveSizeMB = 0
+
+            For Each FS As Long In Me.CLXN_FILE_SIZES
+                TotalSize1 = TotalSize1 + FS
+
+                ' Clusters a file occupies, rounded up to whole clusters. A 5,000 byte file with
+                ' 4,096 byte clusters gives 1.22, which becomes 2. An empty file gives 0 and uses
+                ' no cluster.
+                TotalFStoredBBytes = TotalFStoredBBytes + RoundUp(FS / VClusteSiz)
+
+            Next
+
+            ' Guards against dividing by zero when no file sizes were collected. The average then
+            ' stays 0.
+            If Me.CLXN_FILE_SIZES.Count > 0 Then
+                AveSize = TotalSize1 \ Me.CLXN_FILE_SIZES.Count
+            End If
+
+            ' Bytes allocated on disk, which is the cluster size times the cluster count. With 2
+            ' clusters of 4,096 bytes this is 8,192.
+            TotalFStoredKBytes = VClusteSiz * TotalFStoredBBytes
+
+            ' Wasted space is the allocated size minus the real size, so 8,192 - 5,000 = 3,192
+            ' bytes.
+            WastedHdSpceBbytes = TotalFStoredKBytes - TotalSize1
+            ' Integer division, so the KB and MB columns are truncated. 3,192 bytes shows as 3 KB
+            ' and 0 MB.
+            WastedHdSpceKbytes = (TotalFStoredKBytes - TotalSize1) \ 1024
+            WastedHdSpceMbytes = (TotalFStoredKBytes - TotalSize1) \ 1024 \ 1024
+            ' Truncated to whole MB, so an average under 1 MB shows as 0MB.
+            AveSizeMB = AveSize \ 1024 \ 1024
+
+            Dim LVI As New ListViewItem
+
+            LVI.Text = PrefBytes
+            LVI.SubItems.Add(FormatNumber(TotalFStoredBBytes, 0, TriState.True, TriState.True, TriState.True))
+            LVI.SubItems.Add(FormatNumber(WastedHdSpceBbytes, 0, TriState.True, TriState.True, TriState.True))
+            LVI.SubItems.Add(FormatNumber(WastedHdSpceKbytes, 0, TriState.True, TriState.True, TriState.True))
+            LVI.SubItems.Add(FormatNumber(WastedHdSpceMbytes, 0, TriState.True, TriState.True, TriState.True))
+            ' Only the Scan Now handler updates TTLFLEVENTS. An append scan leaves it unchanged.
+            LVI.SubItems.Add(FormatNumber(Me.TTLFLEVENTS, 0, TriState.True, TriState.True, TriState.True))
+            LVI.SubItems.Add(FormatNumber(AveSizeMB, 0, TriState.True, TriState.True, TriState.True) & "MB")
+            ListView1.Items.Add(LVI)
+
+        Next
+
+        My.Application.DoEvents()
+        ToolStripStatusLabel1.Text = "Finished!"
+        My.Application.DoEvents()
+        Me.LinkLabel1.Enabled = True
+        Me.LinkLabel2.Enabled = True
+
+        My.Application.DoEvents()
+
+        Me.ListView1.AutoResizeColumns(System.Windows.Forms.ColumnHeaderAutoResizeStyle.HeaderSize)
+
+
+    End Function
+
+    ''' <summary>
+    ''' Keeps the existing sizes and adds new ones. Scanning the same folder twice counts its files
+    ''' twice.
+    ''' </summary>
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
+        ListView1.Items.Clear()
+        My.Application.DoEvents()
+        Me.ToolStripStatusLabel1.Text = "Scanning!"
+        Me.LinkLabel1.Enabled = False
+        Me.LinkLabel2.Enabled = False
+        My.Application.DoEvents()
+
+        Dim TTLFLES As Long
+        ' Counting starts from the sizes already held, so the status shows the running total.
+        TTLFLES = Me.CLXN_FILE_SIZES.Count
+        My.Application.DoEvents()
+
+        For Each foundFile As String In My.Computer.FileSystem.GetFiles(Me.TextBox1.Text, FileIO.SearchOption.SearchAllSubDirectories, "*")
+
+            Me.CLXN_FILE_SIZES.Add(My.Computer.FileSystem.GetFileInfo(foundFile).Length)
+
+            TTLFLES = TTLFLES + 1
+
+            If SizeUpdateTicker < My.Computer.Clock.TickCount Then
+                'Only update the sizing every 200ms
+                SizeUpdateTicker = My.Computer.Clock.TickCount + 200
+                ToolStripStatusLabel1.Text = TTLFLES & " files processed..."
+                My.Application.DoEvents()
+            End If
+
+        Next
+
+        My.Application.DoEvents()
+
+        CalcCLS()
+
+    End Sub
+
+    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call LinkLabel1_LinkClicked(sender, e)
+    End Sub
+
+    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+
+        Dim fldDlog As New Windows.Forms.FolderBrowserDialog
+        fldDlog.Description = "Select folder of files to scan"
+        Dim result As System.Windows.Forms.DialogResult = fldDlog.ShowDialog()
+
+        If result = System.Windows.Forms.DialogResult.OK Then
+            Me.TextBox1.Text = fldDlog.SelectedPath
+        End If
+
+    End Sub
+
+    Private Sub MAIN_FRM_ResizeEnd(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        My.Application.DoEvents()
+    End Sub
+
+    Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
+        BASICABOUT.ShowDialog()
+    End Sub
+
+    Private Sub LinkLabel6_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel6.LinkClicked
+        Me.ContextMenuStrip1.Show(Me.LinkLabel6, New System.Drawing.Point(0, 0))
+    End Sub
+
+    Private Sub CopyToClipboardToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToClipboardToolStripMenuItem.Click
+
+        Dim VarString As String
+        VarString = ""
+        ' Only the first five columns are copied. File count and average size are left out.
+        For Each LSTV1Row As ListViewItem In ListView1.Items
+
+            VarString = VarString & "Cluster Size: " & LSTV1Row.Text & "    "
+            VarString = VarString & "Cluster Count: " & LSTV1Row.SubItems(1).Text & "    "
+            VarString = VarString & "Wasted Space Bytes: " & LSTV1Row.SubItems(2).Text & "    "
+            VarString = VarString & "Wasted Space KB: " & LSTV1Row.SubItems(3).Text & "    "
+            VarString = VarString & "Wasted Space MB: " & LSTV1Row.SubItems(4).Text & vbNewLine
+
+        Next
+
+        Clipboard.SetText(VarString, TextDataFormat.Text)
+
+    End Sub
+
+    Private Sub ExportTotxtToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportTotxtToolStripMenuItem.Click
+
+        Dim VarString As String
+        VarString = ""
+        For Each LSTV1Row As ListViewItem In ListView1.Items
+
+            VarString = VarString & "Cluster Size: " & LSTV1Row.Text & "    "
+            VarString = VarString & "Cluster Count: " & LSTV1Row.SubItems(1).Text & "    "
+            VarString = VarString & "Wasted Space Bytes: " & LSTV1Row.SubItems(2).Text & "    "
+            VarString = VarString & "Wasted Space KB: " & LSTV1Row.SubItems(3).Text & "    "
+            VarString = VarString & "Wasted Space MB: " & LSTV1Row.SubItems(4).Text & vbNewLine
+
+        Next
+
+        Dim saveFileDialog1 As New SaveFileDialog
+
+        If saveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+
+            ' False overwrites an existing file instead of appending to it.
+            My.Computer.FileSystem.WriteAllText(saveFileDialog1.FileName, VarString, False)
+
+        End If
+
+
+    End Sub
+
+    ''' <summary>
+    ''' Field order must stay Left, Right, Top, Bottom, because DwmExtendFrameIntoClientArea reads
+    ''' the structure by position, not by name.
+    ''' </summary>
+    Public Structure Margins
+        Public Left As Integer
+        Public Right As Integer
+        Public Top As Integer
+        Public Bottom As Integer
+    End Structure
+End Class
