@@ -38,9 +38,9 @@ Public Class MAIN_FRM
         Dim VisualStr As String
 
 
-        ' Only the first character is read, so the test uses the leading digit of the version
-        ' string. CInt throws if that character is not a digit.
-        VisualStr = Strings.Left(My.Computer.Info.OSVersion, 1)
+        ' The major version is the part of the version string before the first ".", so 10.0 and
+        ' 6.1 are both Vista or later. CInt throws if that part is not a number.
+        VisualStr = Split(My.Computer.Info.OSVersion, ".")(0)
         Dim i As Integer
         i = CInt(VisualStr)
 
@@ -55,7 +55,7 @@ Public Class MAIN_FRM
     End Function
 
 
-    Private Sub MAIN_FRM_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub MAIN_FRM_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
 
         'Used for moving the window around
         If e.Button = Windows.Forms.MouseButtons.Left Then Me.Left += (e.X - PointOfBeginDrag.X) : Me.Top += (e.Y - PointOfBeginDrag.Y)
@@ -77,11 +77,12 @@ Public Class MAIN_FRM
 
     End Sub
 
-    Private Sub MAIN_FRM_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MAIN_FRM_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Me.ListView1.AutoResizeColumns(System.Windows.Forms.ColumnHeaderAutoResizeStyle.HeaderSize)
 
         PANGFX = Me.AeroPanel.CreateGraphics
+        IsVistaSystem = IsVistaSys()
 
 
         Dim womp As String
@@ -90,7 +91,7 @@ Public Class MAIN_FRM
 
     End Sub
 
-    Private Sub MAIN_FRM_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub MAIN_FRM_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
 
         'Used for dragging and moving the window
         PointOfBeginDrag.X = e.X
@@ -125,6 +126,7 @@ Public Class MAIN_FRM
         ' The previous Graphics is disposed before a new one is created on each paint.
         PANGFX.Dispose()
         PANGFX = Me.AeroPanel.CreateGraphics
+        DWMFrame = New SolidBrush(If(IsIt, Color.Black, SystemColors.Control))
         PANGFX.FillRectangle(DWMFrame, New Rectangle(0, 0, Me.Width, Me.Height))
 
 
@@ -364,7 +366,7 @@ Public Class MAIN_FRM
 
     End Sub
 
-    Private Sub MAIN_FRM_ResizeEnd(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MAIN_FRM_ResizeEnd(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         My.Application.DoEvents()
     End Sub
 
