@@ -20,7 +20,7 @@ Public Class MAIN_FRM
     Dim TotalFileSizesInBytes As Long
     Dim SizeUpdateTicker As Long
     Dim Sizess() As String
-    Private CLXN_FILE_SIZES As Collection(Of Long)
+    Private CLXN_FILE_SIZES As New Collection(Of Long)
     Dim TTLFLEVENTS As Long
 
     <System.Runtime.InteropServices.DllImport("dwmapi.dll", CharSet:=CharSet.Auto)> _
@@ -83,6 +83,7 @@ Public Class MAIN_FRM
 
         PANGFX = Me.AeroPanel.CreateGraphics
         IsVistaSystem = IsVistaSys()
+        Sizess = New String() {"512|512 Bytes", "1024|1 KB", "2048|2 KB", "4096|4 KB", "8192|8 KB", "16384|16 KB", "32768|32 KB", "65536|64 KB"}
 
 
         Dim womp As String
@@ -133,16 +134,16 @@ Public Class MAIN_FRM
     End Sub
 
     ''' <summary>
-    ''' Rounds up by converting the number to text and cutting it at the ".", so 2.5 becomes "2."
-    ''' and then 3. A whole number has no "." and is returned unchanged. If an error occurs, a
-    ''' message is shown and 0 is returned.
+    ''' Rounds up: a number whose text holds a "." has a fraction, and becomes its whole part + 1,
+    ''' so 2.5 becomes 3 and 7.62939453125E-05 becomes 1. A whole number has no "." and is returned
+    ''' unchanged. If an error occurs, a message is shown and 0 is returned.
     ''' </summary>
     Public Function RoundUp(ByVal InputVal As Double) As Double
 
         Try
             Dim DecPos As Long = InStr(1, InputVal, ".", vbTextCompare)
             If DecPos > 0 Then
-                RoundUp = CDbl(Mid(InputVal, 1, DecPos)) + 1 'Value before dec + 1
+                RoundUp = Int(InputVal) + 1 'Value before dec + 1
             Else
                 RoundUp = InputVal 'No Dec, safe to round
             End If
@@ -292,7 +293,7 @@ Public Class MAIN_FRM
             LVI.SubItems.Add(FormatNumber(WastedHdSpceBbytes, 0, TriState.True, TriState.True, TriState.True))
             LVI.SubItems.Add(FormatNumber(WastedHdSpceKbytes, 0, TriState.True, TriState.True, TriState.True))
             LVI.SubItems.Add(FormatNumber(WastedHdSpceMbytes, 0, TriState.True, TriState.True, TriState.True))
-            ' Only the Scan Now handler updates TTLFLEVENTS. An append scan leaves it unchanged.
+            ' Files counted by Scan Now and by any Append Scan after it.
             LVI.SubItems.Add(FormatNumber(Me.TTLFLEVENTS, 0, TriState.True, TriState.True, TriState.True))
             LVI.SubItems.Add(FormatNumber(AveSizeMB, 0, TriState.True, TriState.True, TriState.True) & "MB")
             ListView1.Items.Add(LVI)
@@ -344,6 +345,7 @@ Public Class MAIN_FRM
 
         Next
 
+        Me.TTLFLEVENTS = TTLFLES
         My.Application.DoEvents()
 
         CalcCLS()

@@ -1,12 +1,90 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+
 Public Class MainFormTests
+    Implements IDisposable
+
+    ReadOnly Form As New MAIN_FRM
+    ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
+        Form.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Form.Dispose()
+        If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
+    End Sub
+
+    ' Writes files of the given sizes under the test's folder, each one subfolder deeper.
+    Private Function MakeFolder(ByVal Name As String, ByVal ParamArray Sizes() As Integer) As String
+        Dim Where As String = Path.Combine(Folder, Name)
+        Dim Nested As String = Where
+        Directory.CreateDirectory(Where)
+        For i As Integer = 0 To Sizes.Length - 1
+            File.WriteAllBytes(Path.Combine(Nested, "f" & i), New Byte(Sizes(i) - 1) {})
+            Nested = Directory.CreateDirectory(Path.Combine(Nested, "sub")).FullName
+        Next
+        Return Where
+    End Function
+
+    ' Clicks a link as the user would: its LinkClicked event runs the form's handler.
+    Private Shared Sub Click(ByVal Link As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Link, New Object() {New LinkLabelLinkClickedEventArgs(Link.Links(0))})
+    End Sub
+
+    Private Sub Scan(ByVal Link As LinkLabel, ByVal Where As String)
+        Form.TextBox1.Text = Where
+        Click(Link)
+    End Sub
+
+    ' The table's rows, each as its cells joined by "|".
+    Private Function Rows() As String()
+        Return Form.ListView1.Items.Cast(Of ListViewItem)().Select(Function(Row) String.Join("|", Row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(Cell) Cell.Text))).ToArray()
+    End Function
 
     <Fact>
     Public Sub MainWindowLoadsAndPaints()
-        Using Form As New MAIN_FRM
-            Form.Show()
-            Form.AeroPanel.DrawToBitmap(New Bitmap(100, 15), New Rectangle(0, 0, 100, 15))
-            Assert.Equal("Ready!", Form.ToolStripStatusLabel1.Text)
-        End Using
+        Form.AeroPanel.DrawToBitmap(New Bitmap(100, 15), New Rectangle(0, 0, 100, 15))
+        Assert.Equal("Ready!", Form.ToolStripStatusLabel1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ScanNowFillsOneRowPerClusterSize()
+        Scan(Form.LinkLabel1, MakeFolder("a", 0, 5, 4096, 5000, 100000))
+        Dim Table As String() = Rows()
+        Assert.Equal(8, Table.Length)
+        Assert.Equal("512 Bytes|215|979|0|0|5|0MB", Table(0))
+        Assert.Equal("4 KB|29|9,683|9|0|5|0MB", Table(3))
+        Assert.Equal("64 KB|5|218,579|213|0|5|0MB", Table(7))
+        Assert.Equal("Finished!", Form.ToolStripStatusLabel1.Text)
+        Assert.True(Form.LinkLabel1.Enabled AndAlso Form.LinkLabel6.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub AppendScanAddsTheSecondFolder()
+        Scan(Form.LinkLabel1, MakeFolder("a", 0, 5, 4096, 5000, 100000))
+        Scan(Form.LinkLabel2, MakeFolder("b", 1000))
+        Assert.Equal("512 Bytes|217|1,003|0|0|6|0MB", Rows()(0))
+        Assert.Equal("64 KB|6|283,115|276|0|6|0MB", Rows()(7))
+    End Sub
+
+    <Fact>
+    Public Sub EmptyFolderGivesRowsOfZeros()
+        Scan(Form.LinkLabel1, MakeFolder("empty"))
+        Assert.Equal(8, Rows().Length)
+        Assert.All(Rows(), Sub(Row) Assert.EndsWith("|0|0|0|0|0|0MB", Row))
+    End Sub
+
+    <Fact>
+    Public Sub RoundUpGoesToTheNextWholeNumber()
+        Assert.Equal(2.0, Form.RoundUp(2))
+        Assert.Equal(0.0, Form.RoundUp(0))
+        Assert.Equal(2.0, Form.RoundUp(5000 / 4096))
+        Assert.Equal(1.0, Form.RoundUp(5 / 65536))
     End Sub
 
 End Class
