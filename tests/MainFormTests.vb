@@ -1,7 +1,6 @@
 Imports System.Globalization
 Imports System.IO
 Imports System.Reflection
-Imports System.Threading
 
 Public Class MainFormTests
     Implements IDisposable
@@ -10,7 +9,7 @@ Public Class MainFormTests
     ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
 
     Public Sub New()
-        Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
+        Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
         Form.Show()
     End Sub
 
@@ -39,6 +38,22 @@ Public Class MainFormTests
     Private Sub Scan(ByVal Link As LinkLabel, ByVal Where As String)
         Form.TextBox1.Text = Where
         Click(Link)
+    End Sub
+
+    ' Acts on the next modal dialog from inside its message loop, as the user would.
+    Private Shared Sub OnDialog(ByVal Act As Action(Of Form))
+        Dim Ticker As New Timer With {.Interval = 100}
+        AddHandler Ticker.Tick, Sub()
+                                    Dim Dialog As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+                                    If Not Dialog.Modal Then Return
+                                    Ticker.Dispose()
+                                    Act(Dialog)
+                                End Sub
+        Ticker.Start()
+    End Sub
+
+    Private Shared Sub ClickButton(ByVal Dialog As Form, ByVal Text As String)
+        Dialog.Controls.OfType(Of Button)().First(Function(Button) Button.Text = Text).PerformClick()
     End Sub
 
     ' The table's rows, each as its cells joined by "|".
@@ -85,6 +100,45 @@ Public Class MainFormTests
         Assert.Equal(0.0, Form.RoundUp(0))
         Assert.Equal(2.0, Form.RoundUp(5000 / 4096))
         Assert.Equal(1.0, Form.RoundUp(5 / 65536))
+    End Sub
+
+    Const FirstExportedRow As String = "Cluster Size: 512 Bytes    Cluster Count: 215    Wasted Space Bytes: 979    Wasted Space KB: 0    Wasted Space MB: 0"
+
+    <Fact>
+    Public Sub ExportWritesTheRowsToTheChosenFile()
+        Scan(Form.LinkLabel1, MakeFolder("a", 0, 5, 4096, 5000, 100000))
+        Dim Chosen As String = Path.Combine(Folder, "rows.txt")
+        OnDialog(Sub(Dialog) ClickButton(Dialog, "Cancel"))
+        Form.ExportTotxtToolStripMenuItem.PerformClick()
+        Assert.False(File.Exists(Chosen))
+        OnDialog(Sub(Dialog)
+                     Dialog.ActiveControl.Text = Chosen
+                     ClickButton(Dialog, "Save")
+                 End Sub)
+        Form.ExportTotxtToolStripMenuItem.PerformClick()
+        Dim Lines As String() = File.ReadAllLines(Chosen)
+        Assert.Equal(8, Lines.Length)
+        Assert.Equal(FirstExportedRow, Lines(0))
+    End Sub
+
+    <Fact>
+    Public Sub CopyPutsTheRowsOnTheClipboard()
+        Scan(Form.LinkLabel1, MakeFolder("a", 0, 5, 4096, 5000, 100000))
+        Form.CopyToClipboardToolStripMenuItem.PerformClick()
+        Dim Lines As String() = Clipboard.GetText().Split(New String() {vbNewLine}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal(8, Lines.Length)
+        Assert.Equal(FirstExportedRow, Lines(0))
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheExeVersionAndOkClosesIt()
+        Dim Shown As String = Nothing
+        OnDialog(Sub(Dialog)
+                     Shown = CType(Dialog, BASICABOUT).GetVersionNumber1.Label1.Text
+                     ClickButton(Dialog, "Ok")
+                 End Sub)
+        Click(Form.LinkLabel3)
+        Assert.Equal("Version : " & FileVersionInfo.GetVersionInfo(GetType(MAIN_FRM).Assembly.Location).FileVersion, Shown)
     End Sub
 
 End Class
