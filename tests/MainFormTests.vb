@@ -30,6 +30,11 @@ Public Class MainFormTests
         Return Where
     End Function
 
+    ' Nested, with an empty and a tiny file: 109,101 bytes in 5 files.
+    Private Function SampleFolder() As String
+        Return MakeFolder("a", 0, 5, 4096, 5000, 100000)
+    End Function
+
     ' Clicks a link as the user would: its LinkClicked event runs the form's handler.
     Private Shared Sub Click(ByVal Link As LinkLabel)
         GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Link, New Object() {New LinkLabelLinkClickedEventArgs(Link.Links(0))})
@@ -69,7 +74,7 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub ScanNowFillsOneRowPerClusterSize()
-        Scan(Form.LinkLabel1, MakeFolder("a", 0, 5, 4096, 5000, 100000))
+        Scan(Form.LinkLabel1, SampleFolder())
         Dim Table As String() = Rows()
         Assert.Equal(8, Table.Length)
         Assert.Equal("512 Bytes|215|979|0|0|5|0MB", Table(0))
@@ -81,7 +86,7 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub AppendScanAddsTheSecondFolder()
-        Scan(Form.LinkLabel1, MakeFolder("a", 0, 5, 4096, 5000, 100000))
+        Scan(Form.LinkLabel1, SampleFolder())
         Scan(Form.LinkLabel2, MakeFolder("b", 1000))
         Assert.Equal("512 Bytes|217|1,003|0|0|6|0MB", Rows()(0))
         Assert.Equal("64 KB|6|283,115|276|0|6|0MB", Rows()(7))
@@ -106,7 +111,7 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub ExportWritesTheRowsToTheChosenFile()
-        Scan(Form.LinkLabel1, MakeFolder("a", 0, 5, 4096, 5000, 100000))
+        Scan(Form.LinkLabel1, SampleFolder())
         Dim Chosen As String = Path.Combine(Folder, "rows.txt")
         OnDialog(Sub(Dialog) ClickButton(Dialog, "Cancel"))
         Form.ExportTotxtToolStripMenuItem.PerformClick()
@@ -123,7 +128,7 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub CopyPutsTheRowsOnTheClipboard()
-        Scan(Form.LinkLabel1, MakeFolder("a", 0, 5, 4096, 5000, 100000))
+        Scan(Form.LinkLabel1, SampleFolder())
         Form.CopyToClipboardToolStripMenuItem.PerformClick()
         Dim Lines As String() = Clipboard.GetText().Split(New String() {vbNewLine}, StringSplitOptions.RemoveEmptyEntries)
         Assert.Equal(8, Lines.Length)
