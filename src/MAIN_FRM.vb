@@ -127,7 +127,7 @@ Public Class MAIN_FRM
         ' The previous Graphics is disposed before a new one is created on each paint.
         PANGFX.Dispose()
         PANGFX = Me.AeroPanel.CreateGraphics
-        DWMFrame = New SolidBrush(If(IsIt, Color.Black, SystemColors.Control))
+        DWMFrame = If(IsIt, Brushes.Black, SystemBrushes.Control)
         PANGFX.FillRectangle(DWMFrame, New Rectangle(0, 0, Me.Width, Me.Height))
 
 
