@@ -330,9 +330,14 @@ Public Class MAIN_FRM
         TTLFLES = Me.CLXN_FILE_SIZES.Count
         My.Application.DoEvents()
 
-        For Each foundFile As String In My.Computer.FileSystem.GetFiles(Me.TextBox1.Text, FileIO.SearchOption.SearchAllSubDirectories, "*")
+        For Each foundFile As String In recursivesearch.GetFiles(Me.TextBox1.Text)
 
-            Me.CLXN_FILE_SIZES.Add(My.Computer.FileSystem.GetFileInfo(foundFile).Length)
+            ' A file whose size cannot be read is skipped. It is neither stored nor counted.
+            Try
+                Me.CLXN_FILE_SIZES.Add(My.Computer.FileSystem.GetFileInfo(foundFile).Length)
+            Catch ex As Exception
+                Continue For
+            End Try
 
             TTLFLES = TTLFLES + 1
 

@@ -1,6 +1,7 @@
 Imports System.Globalization
 Imports System.IO
 Imports System.Reflection
+Imports System.Runtime.InteropServices
 
 Public Class MainFormTests
     Implements IDisposable
@@ -84,12 +85,31 @@ Public Class MainFormTests
         Assert.True(Form.LinkLabel1.Enabled AndAlso Form.LinkLabel6.Enabled)
     End Sub
 
+    <DllImport("libc")>
+    Private Shared Function chmod(ByVal Path As String, ByVal Mode As Integer) As Integer
+    End Function
+
+    ' Sets the user that this thread's file access is checked for.
+    <DllImport("libc")>
+    Private Shared Function setfsuid(ByVal Uid As Integer) As Integer
+    End Function
+
     <Fact>
     Public Sub AppendScanAddsTheSecondFolder()
         Scan(Form.LinkLabel1, SampleFolder())
-        Scan(Form.LinkLabel2, MakeFolder("b", 1000))
+        ' b/sub can be listed but not entered, as user nobody: the file in it and the folder below
+        ' it cannot be read, and are skipped.
+        Dim Second As String = MakeFolder("b", 1000, 7, 9)
+        chmod(Path.Combine(Second, "sub"), &O744)
+        setfsuid(65534)
+        Try
+            Scan(Form.LinkLabel2, Second)
+        Finally
+            setfsuid(0)
+        End Try
         Assert.Equal("512 Bytes|217|1,003|0|0|6|0MB", Rows()(0))
         Assert.Equal("64 KB|6|283,115|276|0|6|0MB", Rows()(7))
+        Assert.True(Form.LinkLabel1.Enabled AndAlso Form.LinkLabel2.Enabled)
     End Sub
 
     <Fact>
@@ -97,6 +117,19 @@ Public Class MainFormTests
         Scan(Form.LinkLabel1, MakeFolder("empty"))
         Assert.Equal(8, Rows().Length)
         Assert.All(Rows(), Sub(Row) Assert.EndsWith("|0|0|0|0|0|0MB", Row))
+    End Sub
+
+    <Fact>
+    Public Sub MissingFolderIsReportedAndTheScanEnds()
+        Dim Shown As String = Nothing
+        OnDialog(Sub(Dialog)
+                     Shown = Dialog.Text
+                     ClickButton(Dialog, "OK")
+                 End Sub)
+        Scan(Form.LinkLabel1, Path.Combine(Folder, "missing"))
+        Assert.Equal("Scan Error", Shown)
+        Assert.Equal("Finished!", Form.ToolStripStatusLabel1.Text)
+        Assert.True(Form.LinkLabel1.Enabled)
     End Sub
 
     <Fact>
