@@ -17,7 +17,6 @@ Public Class MAIN_FRM
     Dim PointOfBeginDrag As Point
     Dim DWMFrame As SolidBrush
     Dim inset As Margins
-    Dim TotalFileSizesInBytes As Long
     Dim SizeUpdateTicker As Long
     Dim Sizess() As String
     Private CLXN_FILE_SIZES As New Collection(Of Long)
@@ -34,7 +33,6 @@ Public Class MAIN_FRM
     Function IsVistaSys() As Boolean
 
         'Fuzzy logic to determine whether or not we're on Vista
-        Dim ItIs As System.Windows.Forms.DialogResult
         Dim VisualStr As String
 
 
@@ -84,11 +82,6 @@ Public Class MAIN_FRM
         PANGFX = Me.AeroPanel.CreateGraphics
         IsVistaSystem = IsVistaSys()
         Sizess = New String() {"512|512 Bytes", "1024|1 KB", "2048|2 KB", "4096|4 KB", "8192|8 KB", "16384|16 KB", "32768|32 KB", "65536|64 KB"}
-
-
-        Dim womp As String
-
-        womp = FormatNumber(1000.34, 0, TriState.True, TriState.UseDefault, TriState.UseDefault)
 
     End Sub
 
@@ -169,7 +162,6 @@ Public Class MAIN_FRM
         My.Application.DoEvents()
         My.Application.DoEvents()
 
-        Dim TTLFLES As Long
         Dim fileinfor As IO.FileInfo
         Dim ex As Exception
         Dim FileNames As New Collection(Of String)
@@ -212,12 +204,6 @@ Public Class MAIN_FRM
 
     Public Function CalcCLS() As Boolean
 
-        Dim TotalBytesWasted As Int32
-        Dim TotalSize As Int32
-        Dim Ten, NineK, VMultiplier, NineK8, FIF, Answer As Int64
-        Dim VarBytes, NeedSpace, wastedspace, InLoop, VivaNum, Z, FinalSpace As Int64
-        Dim NeedS, FinalSpaceBytes As Int32
-        Dim FullSpaces, NetSpace, Remaining, xBytes, BigSpace, NeedSS As Double
         Dim thelist As String()
 
         ToolStripStatusLabel1.Text = "Calculating..."
@@ -234,17 +220,13 @@ Public Class MAIN_FRM
             VarClustSize = CLng(thelist(0))
 
             Dim TotalSize1 As Long
-            Dim TotalFStoredBBytes, WastedHdSpceBbytes, TotalFStoredKBytes, TotalFStoredMBytes, FileCount1, TOtalFileCounta As Long
+            Dim TotalFStoredBBytes, WastedHdSpceBbytes, TotalFStoredKBytes As Long
             Dim WastedHdSpceKbytes, WastedHdSpceMbytes As Int32
-            Dim FileCount As Int32
             Dim AveSize As Int32
             Dim AveSizeMB As Int32
             Dim PrefBytes As String
 
             PrefBytes = thelist(1)
-
-            Dim VClusteSiz As Long
-            VClusteSiz = VarClustSize
 
             TotalSize1 = 0
             TotalFStoredBBytes = 0
@@ -262,7 +244,7 @@ Public Class MAIN_FRM
                 ' Clusters a file occupies, rounded up to whole clusters. A 5,000 byte file with
                 ' 4,096 byte clusters gives 1.22, which becomes 2. An empty file gives 0 and uses
                 ' no cluster.
-                TotalFStoredBBytes = TotalFStoredBBytes + RoundUp(FS / VClusteSiz)
+                TotalFStoredBBytes = TotalFStoredBBytes + RoundUp(FS / VarClustSize)
 
             Next
 
@@ -274,7 +256,7 @@ Public Class MAIN_FRM
 
             ' Bytes allocated on disk, which is the cluster size times the cluster count. With 2
             ' clusters of 4,096 bytes this is 8,192.
-            TotalFStoredKBytes = VClusteSiz * TotalFStoredBBytes
+            TotalFStoredKBytes = VarClustSize * TotalFStoredBBytes
 
             ' Wasted space is the allocated size minus the real size, so 8,192 - 5,000 = 3,192
             ' bytes.
