@@ -12,35 +12,35 @@ Imports System.Collections.ObjectModel
 Public Class MAIN_FRM
 
     'Variables
-    Dim PANGFX As Drawing.Graphics
+    Dim PanelGraphics As Drawing.Graphics
     Dim IsVistaSystem As Boolean
     Dim PointOfBeginDrag As Point
     Dim DWMFrame As SolidBrush
     Dim inset As Margins
     Dim SizeUpdateTicker As Long
-    Dim Sizess() As String
-    Private CLXN_FILE_SIZES As New Collection(Of Long)
-    Dim TTLFLEVENTS As Long
+    Dim ClusterSizes() As String
+    Private FileSizes As New Collection(Of Long)
+    Dim TotalFiles As Long
 
     <System.Runtime.InteropServices.DllImport("dwmapi.dll", CharSet:=CharSet.Auto)> _
     Public Shared Sub DwmExtendFrameIntoClientArea(ByVal hWnd As IntPtr, ByRef pMargins As Margins)
     End Sub
 
     <System.Runtime.InteropServices.DllImport("dwmapi.dll", CharSet:=CharSet.Auto)> _
-    Public Shared Sub DwmIsCompositionEnabled(ByRef IsIt As Boolean)
+    Public Shared Sub DwmIsCompositionEnabled(ByRef CompositionEnabled As Boolean)
     End Sub
 
     Function IsVistaSys() As Boolean
 
         'Fuzzy logic to determine whether or not we're on Vista
-        Dim VisualStr As String
+        Dim MajorVersion As String
 
 
         ' The major version is the part of the version string before the first ".", so 10.0 and
         ' 6.1 are both Vista or later. CInt throws if that part is not a number.
-        VisualStr = Split(My.Computer.Info.OSVersion, ".")(0)
+        MajorVersion = Split(My.Computer.Info.OSVersion, ".")(0)
         Dim i As Integer
-        i = CInt(VisualStr)
+        i = CInt(MajorVersion)
 
         If i >= 6 Then
             'Is Vista
@@ -79,9 +79,9 @@ Public Class MAIN_FRM
 
         Me.ListView1.AutoResizeColumns(System.Windows.Forms.ColumnHeaderAutoResizeStyle.HeaderSize)
 
-        PANGFX = Me.AeroPanel.CreateGraphics
+        PanelGraphics = Me.AeroPanel.CreateGraphics
         IsVistaSystem = IsVistaSys()
-        Sizess = New String() {"512|512 Bytes", "1024|1 KB", "2048|2 KB", "4096|4 KB", "8192|8 KB", "16384|16 KB", "32768|32 KB", "65536|64 KB"}
+        ClusterSizes = New String() {"512|512 Bytes", "1024|1 KB", "2048|2 KB", "4096|4 KB", "8192|8 KB", "16384|16 KB", "32768|32 KB", "65536|64 KB"}
 
     End Sub
 
@@ -101,13 +101,13 @@ Public Class MAIN_FRM
         inset.Right = 0
         inset.Bottom = 0
 
-        Dim IsIt As Boolean = False
+        Dim CompositionEnabled As Boolean = False
 
-        ' dwmapi.dll is only called on version 6 and later. Otherwise IsIt stays False and the
-        ' panel falls back to the system control colour.
-        If IsVistaSystem = True Then DwmIsCompositionEnabled(IsIt)
+        ' dwmapi.dll is only called on version 6 and later. Otherwise CompositionEnabled stays False
+        ' and the panel falls back to the system control colour.
+        If IsVistaSystem = True Then DwmIsCompositionEnabled(CompositionEnabled)
 
-        If IsIt = True Then
+        If CompositionEnabled = True Then
 
             If IsVistaSystem = True Then DwmExtendFrameIntoClientArea(Me.Handle, inset)
 
@@ -118,10 +118,10 @@ Public Class MAIN_FRM
         End If
 
         ' The previous Graphics is disposed before a new one is created on each paint.
-        PANGFX.Dispose()
-        PANGFX = Me.AeroPanel.CreateGraphics
-        DWMFrame = If(IsIt, Brushes.Black, SystemBrushes.Control)
-        PANGFX.FillRectangle(DWMFrame, New Rectangle(0, 0, Me.Width, Me.Height))
+        PanelGraphics.Dispose()
+        PanelGraphics = Me.AeroPanel.CreateGraphics
+        DWMFrame = If(CompositionEnabled, Brushes.Black, SystemBrushes.Control)
+        PanelGraphics.FillRectangle(DWMFrame, New Rectangle(0, 0, Me.Width, Me.Height))
 
 
     End Sub
@@ -149,8 +149,8 @@ Public Class MAIN_FRM
 
         ListView1.Items.Clear()
         ' Old sizes are cleared so this scan does not add to the previous one.
-        Me.CLXN_FILE_SIZES.Clear()
-        Me.TTLFLEVENTS = 0
+        Me.FileSizes.Clear()
+        Me.TotalFiles = 0
         My.Application.DoEvents()
 
 
@@ -162,7 +162,7 @@ Public Class MAIN_FRM
         My.Application.DoEvents()
         My.Application.DoEvents()
 
-        Dim fileinfor As IO.FileInfo
+        Dim FoundFileInfo As IO.FileInfo
         Dim ex As Exception
         Dim FileNames As New Collection(Of String)
 
@@ -172,20 +172,20 @@ Public Class MAIN_FRM
             ' A file whose size cannot be read is skipped. It is neither stored nor counted.
             Try
                 'Read the file to get the file size
-                fileinfor = New IO.FileInfo(foundFile)
-                Me.CLXN_FILE_SIZES.Add(fileinfor.Length)
+                FoundFileInfo = New IO.FileInfo(foundFile)
+                Me.FileSizes.Add(FoundFileInfo.Length)
             Catch ex
                 Continue For
             End Try
 
-            Me.TTLFLEVENTS = Me.TTLFLEVENTS + 1
+            Me.TotalFiles = Me.TotalFiles + 1
 
             ' Status and DoEvents run at most every 200 ms, so the UI stays responsive without
             ' slowing the scan.
             If SizeUpdateTicker < My.Computer.Clock.TickCount Then
                 'Only update the sizing every 200ms
                 SizeUpdateTicker = My.Computer.Clock.TickCount + 200
-                ToolStripStatusLabel1.Text = Me.TTLFLEVENTS & " files processed..."
+                ToolStripStatusLabel1.Text = Me.TotalFiles & " files processed..."
                 My.Application.DoEvents()
             End If
 
@@ -211,17 +211,17 @@ Public Class MAIN_FRM
 
         ' Each entry is "clusterSize|label". The first field must parse as a Long and must not be
         ' zero, because it is the divisor below. The second field becomes the row text.
-        For Each VData As String In Sizess
+        For Each VData As String In ClusterSizes
 
-            Dim VarClustSize As Long
+            Dim ClusterSize As Long
 
             thelist = Split(VData, "|")
 
-            VarClustSize = CLng(thelist(0))
+            ClusterSize = CLng(thelist(0))
 
             Dim TotalSize1 As Long
-            Dim TotalFStoredBBytes, WastedHdSpceBbytes, TotalFStoredKBytes As Long
-            Dim WastedHdSpceKbytes, WastedHdSpceMbytes As Int32
+            Dim ClusterCount, WastedBytes, AllocatedBytes As Long
+            Dim WastedKB, WastedMB As Int32
             Dim AveSize As Int32
             Dim AveSizeMB As Int32
             Dim PrefBytes As String
@@ -229,54 +229,54 @@ Public Class MAIN_FRM
             PrefBytes = thelist(1)
 
             TotalSize1 = 0
-            TotalFStoredBBytes = 0
-            WastedHdSpceBbytes = 0
-            TotalFStoredKBytes = 0
-            WastedHdSpceKbytes = 0
-            WastedHdSpceMbytes = 0
+            ClusterCount = 0
+            WastedBytes = 0
+            AllocatedBytes = 0
+            WastedKB = 0
+            WastedMB = 0
 
             AveSize = 0
             AveSizeMB = 0
 
-            For Each FS As Long In Me.CLXN_FILE_SIZES
+            For Each FS As Long In Me.FileSizes
                 TotalSize1 = TotalSize1 + FS
 
                 ' Clusters a file occupies, rounded up to whole clusters. A 5,000 byte file with
                 ' 4,096 byte clusters gives 1.22, which becomes 2. An empty file gives 0 and uses
                 ' no cluster.
-                TotalFStoredBBytes = TotalFStoredBBytes + RoundUp(FS / VarClustSize)
+                ClusterCount = ClusterCount + RoundUp(FS / ClusterSize)
 
             Next
 
             ' Guards against dividing by zero when no file sizes were collected. The average then
             ' stays 0.
-            If Me.CLXN_FILE_SIZES.Count > 0 Then
-                AveSize = TotalSize1 \ Me.CLXN_FILE_SIZES.Count
+            If Me.FileSizes.Count > 0 Then
+                AveSize = TotalSize1 \ Me.FileSizes.Count
             End If
 
             ' Bytes allocated on disk, which is the cluster size times the cluster count. With 2
             ' clusters of 4,096 bytes this is 8,192.
-            TotalFStoredKBytes = VarClustSize * TotalFStoredBBytes
+            AllocatedBytes = ClusterSize * ClusterCount
 
             ' Wasted space is the allocated size minus the real size, so 8,192 - 5,000 = 3,192
             ' bytes.
-            WastedHdSpceBbytes = TotalFStoredKBytes - TotalSize1
+            WastedBytes = AllocatedBytes - TotalSize1
             ' Integer division, so the KB and MB columns are truncated. 3,192 bytes shows as 3 KB
             ' and 0 MB.
-            WastedHdSpceKbytes = (TotalFStoredKBytes - TotalSize1) \ 1024
-            WastedHdSpceMbytes = (TotalFStoredKBytes - TotalSize1) \ 1024 \ 1024
+            WastedKB = (AllocatedBytes - TotalSize1) \ 1024
+            WastedMB = (AllocatedBytes - TotalSize1) \ 1024 \ 1024
             ' Truncated to whole MB, so an average under 1 MB shows as 0MB.
             AveSizeMB = AveSize \ 1024 \ 1024
 
             Dim LVI As New ListViewItem
 
             LVI.Text = PrefBytes
-            LVI.SubItems.Add(FormatNumber(TotalFStoredBBytes, 0, TriState.True, TriState.True, TriState.True))
-            LVI.SubItems.Add(FormatNumber(WastedHdSpceBbytes, 0, TriState.True, TriState.True, TriState.True))
-            LVI.SubItems.Add(FormatNumber(WastedHdSpceKbytes, 0, TriState.True, TriState.True, TriState.True))
-            LVI.SubItems.Add(FormatNumber(WastedHdSpceMbytes, 0, TriState.True, TriState.True, TriState.True))
+            LVI.SubItems.Add(FormatNumber(ClusterCount, 0, TriState.True, TriState.True, TriState.True))
+            LVI.SubItems.Add(FormatNumber(WastedBytes, 0, TriState.True, TriState.True, TriState.True))
+            LVI.SubItems.Add(FormatNumber(WastedKB, 0, TriState.True, TriState.True, TriState.True))
+            LVI.SubItems.Add(FormatNumber(WastedMB, 0, TriState.True, TriState.True, TriState.True))
             ' Files counted by Scan Now and by any Append Scan after it.
-            LVI.SubItems.Add(FormatNumber(Me.TTLFLEVENTS, 0, TriState.True, TriState.True, TriState.True))
+            LVI.SubItems.Add(FormatNumber(Me.TotalFiles, 0, TriState.True, TriState.True, TriState.True))
             LVI.SubItems.Add(FormatNumber(AveSizeMB, 0, TriState.True, TriState.True, TriState.True) & "MB")
             ListView1.Items.Add(LVI)
 
@@ -307,32 +307,32 @@ Public Class MAIN_FRM
         Me.LinkLabel2.Enabled = False
         My.Application.DoEvents()
 
-        Dim TTLFLES As Long
+        Dim FilesSoFar As Long
         ' Counting starts from the sizes already held, so the status shows the running total.
-        TTLFLES = Me.CLXN_FILE_SIZES.Count
+        FilesSoFar = Me.FileSizes.Count
         My.Application.DoEvents()
 
         For Each foundFile As String In recursivesearch.GetFiles(Me.TextBox1.Text)
 
             ' A file whose size cannot be read is skipped. It is neither stored nor counted.
             Try
-                Me.CLXN_FILE_SIZES.Add(My.Computer.FileSystem.GetFileInfo(foundFile).Length)
+                Me.FileSizes.Add(My.Computer.FileSystem.GetFileInfo(foundFile).Length)
             Catch ex As Exception
                 Continue For
             End Try
 
-            TTLFLES = TTLFLES + 1
+            FilesSoFar = FilesSoFar + 1
 
             If SizeUpdateTicker < My.Computer.Clock.TickCount Then
                 'Only update the sizing every 200ms
                 SizeUpdateTicker = My.Computer.Clock.TickCount + 200
-                ToolStripStatusLabel1.Text = TTLFLES & " files processed..."
+                ToolStripStatusLabel1.Text = FilesSoFar & " files processed..."
                 My.Application.DoEvents()
             End If
 
         Next
 
-        Me.TTLFLEVENTS = TTLFLES
+        Me.TotalFiles = FilesSoFar
         My.Application.DoEvents()
 
         CalcCLS()
