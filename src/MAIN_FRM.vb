@@ -263,8 +263,8 @@ Public Class MAIN_FRM
             WastedBytes = AllocatedBytes - TotalSize1
             ' Integer division, so the KB and MB columns are truncated. 3,192 bytes shows as 3 KB
             ' and 0 MB.
-            WastedKB = (AllocatedBytes - TotalSize1) \ 1024
-            WastedMB = (AllocatedBytes - TotalSize1) \ 1024 \ 1024
+            WastedKB = WastedBytes \ 1024
+            WastedMB = WastedBytes \ 1024 \ 1024
             ' Truncated to whole MB, so an average under 1 MB shows as 0MB.
             AveSizeMB = AveSize \ 1024 \ 1024
 
